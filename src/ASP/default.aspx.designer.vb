@@ -11,24 +11,7 @@ Namespace ASP
 <System.Runtime.CompilerServices.CompilerGlobalScope()>
 Public Class admin_licenses_default_aspx
     Inherits Global.admin_licenses_default
-
-    Protected WithEvents Head1 As Global.System.Web.UI.HtmlControls.HtmlHead
-
-    Protected WithEvents litHead As Global.System.Web.UI.WebControls.Literal
-
-    Protected WithEvents Image2 As Global.System.Web.UI.WebControls.Image
-
-    Protected WithEvents LicenseReminder As Global.System.Web.UI.WebControls.RadioButtonList
-
-    Protected WithEvents ReminderDiv As Global.System.Web.UI.HtmlControls.HtmlGenericControl
-
-    Protected WithEvents RequestQuoteButton As Global.System.Web.UI.WebControls.LinkButton
-
-    Protected WithEvents GridActions As Global.System.Web.UI.HtmlControls.HtmlGenericControl
-
-    Protected WithEvents BottomControls As Global.System.Web.UI.HtmlControls.HtmlGenericControl
-
-    Protected WithEvents form1 As Global.System.Web.UI.HtmlControls.HtmlForm
+    Implements System.Web.SessionState.IRequiresSessionState
 
     Private Shared __initialized As Boolean
     Private Shared __stringResource As Object
