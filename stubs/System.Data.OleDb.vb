@@ -67,10 +67,6 @@ Namespace System.Data.OleDb
             Return New OleDbDataReader(rows.CreateDataReader())
         End Function
 
-        Public Function ExecuteNonQuery() As Integer
-            Return Bound().ExecuteNonQuery()
-        End Function
-
         Public Sub Dispose() Implements IDisposable.Dispose
             Command.Dispose()
         End Sub

@@ -242,21 +242,13 @@ Namespace Telerik.Web.UI
             End Set
         End Property
 
-        Private Property SortExpression As String
+        ' The DataView sort of the rows: a column's SortExpression and ASC or DESC.
+        Private Property Sort As String
             Get
-                Return CStr(ViewState("SortExpression"))
+                Return CStr(ViewState("Sort"))
             End Get
             Set(value As String)
-                ViewState("SortExpression") = value
-            End Set
-        End Property
-
-        Private Property SortDescending As Boolean
-            Get
-                Return CBool(If(ViewState("SortDescending"), False))
-            End Get
-            Set(value As Boolean)
-                ViewState("SortDescending") = value
+                ViewState("Sort") = value
             End Set
         End Property
 
@@ -276,7 +268,7 @@ Namespace Telerik.Web.UI
             Controls.Clear()
             MasterTableView.DataKeyValues.Clear()
             Dim rows As New DataView(CType(DataSource, DataTable))
-            If SortExpression <> "" Then rows.Sort = SortExpression & If(SortDescending, " DESC", " ASC")
+            rows.Sort = Sort
             RowCount = rows.Count
             Dim first As Integer = If(AllowPaging, CurrentPageIndex * PageSize, 0)
             Dim last As Integer = If(AllowPaging, Math.Min(first + PageSize, RowCount), RowCount) - 1
@@ -315,8 +307,7 @@ Namespace Telerik.Web.UI
             If parts(0) = "Page" Then
                 CurrentPageIndex = CInt(parts(1))
             Else
-                SortDescending = parts(1) = SortExpression AndAlso Not SortDescending
-                SortExpression = parts(1)
+                Sort = parts(1) & If(Sort = parts(1) & " ASC", " DESC", " ASC")
             End If
             Rebind()
         End Sub

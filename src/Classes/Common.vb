@@ -23,7 +23,7 @@ Namespace Passwordstate
 
             Try
 
-                Dim Settings As DataRow = Query("SELECT FontFamily, FontSize FROM SystemSettings").Rows(0)
+                Dim Settings As DataRow = ExecuteSQL("SELECT FontFamily, FontSize FROM SystemSettings").Rows(0)
                 Styling = "<style type=""text/css"">body, table, select { font-family: " & Settings("FontFamily").ToString() & "; font-size: " & Settings("FontSize").ToString() & "; }</style>"
 
             Catch ex As Exception
@@ -43,7 +43,7 @@ Namespace Passwordstate
 
             Try
 
-                Execute("INSERT INTO DebugInfo (DateTime, DebugType, Details, Severity) VALUES (?, ?, ?, ?)", DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss"), DebugType, Details, Severity)
+                ExecuteSQL("INSERT INTO DebugInfo (DateTime, DebugType, Details, Severity) VALUES (?, ?, ?, ?)", DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss"), DebugType, Details, Severity)
 
             Catch ex As Exception
 
@@ -65,9 +65,9 @@ Namespace Passwordstate
         End Sub
 
         ''' <summary>
-        ''' Runs a query whose ? markers take the values in order, and returns its rows.
+        ''' Runs SQL whose ? markers take the values in order, and returns the rows it selects.
         ''' </summary>
-        Friend Shared Function Query(ByVal strSQL As String, ByVal ParamArray Values() As Object) As DataTable
+        Friend Shared Function ExecuteSQL(ByVal strSQL As String, ByVal ParamArray Values() As Object) As DataTable
 
             Dim Rows As New DataTable
             Dim strConnection As New OleDbConnection("Provider=SQLNCLI11;" & ConfigurationManager.ConnectionStrings("PasswordstateConnectionString").ConnectionString)
@@ -87,26 +87,6 @@ Namespace Passwordstate
             Return Rows
 
         End Function
-
-        ''' <summary>
-        ''' Runs a statement whose ? markers take the values in order.
-        ''' </summary>
-        Friend Shared Sub Execute(ByVal strSQL As String, ByVal ParamArray Values() As Object)
-
-            Dim strConnection As New OleDbConnection("Provider=SQLNCLI11;" & ConfigurationManager.ConnectionStrings("PasswordstateConnectionString").ConnectionString)
-            strConnection.Open()
-
-            Dim DBCommand As New OleDbCommand(strSQL, strConnection)
-            For Each Value As Object In Values
-                DBCommand.Parameters.AddWithValue("?", Value)
-            Next
-            DBCommand.ExecuteNonQuery()
-
-            ' Clean up objects
-            DBCommand.Dispose()
-            strConnection.Dispose()
-
-        End Sub
 
     End Class
 

@@ -10,7 +10,7 @@ Namespace Passwordstate
 
             Try
 
-                Dim Settings As DataTable = Common.Query("SELECT PageSize FROM GridSettings WHERE UserID = ? AND GridName = ? AND ScreenResolution = ?", HttpContext.Current.Session("UserID"), GridName, ScreenResolution & "")
+                Dim Settings As DataTable = Common.ExecuteSQL("SELECT PageSize FROM GridSettings WHERE UserID = ? AND GridName = ? AND ScreenResolution = ?", HttpContext.Current.Session("UserID"), GridName, ScreenResolution & "")
 
                 If Settings.Rows.Count > 0 Then
                     Dim PageSize As Integer = CInt(Settings.Rows(0)("PageSize"))
@@ -33,8 +33,8 @@ Namespace Passwordstate
 
             Try
 
-                Common.Execute("DELETE FROM GridSettings WHERE UserID = ? AND GridName = ? AND ScreenResolution = ?", HttpContext.Current.Session("UserID"), GridName, ScreenResolution & "")
-                Common.Execute("INSERT INTO GridSettings (UserID, GridName, ScreenResolution, PageSize) VALUES (?, ?, ?, ?)", HttpContext.Current.Session("UserID"), GridName, ScreenResolution & "", PageSize)
+                Common.ExecuteSQL("DELETE FROM GridSettings WHERE UserID = ? AND GridName = ? AND ScreenResolution = ?", HttpContext.Current.Session("UserID"), GridName, ScreenResolution & "")
+                Common.ExecuteSQL("INSERT INTO GridSettings (UserID, GridName, ScreenResolution, PageSize) VALUES (?, ?, ?, ?)", HttpContext.Current.Session("UserID"), GridName, ScreenResolution & "", PageSize)
 
             Catch ex As Exception
 

@@ -12,7 +12,7 @@ Namespace Passwordstate
 
             Try
 
-                Licenses = Common.Query("SELECT LicenseID, LicenseType, RegistrationName, NoLicenses, CASE WHEN NoLicenses IS NULL THEN 'Not Installed' ELSE CAST(NoLicenses AS TEXT) END AS DisplayLabel, SupportExpires, RegistrationKey FROM Licenses WHERE (? = '' OR LicenseType = ?) ORDER BY LicenseID", Filter, Filter)
+                Licenses = Common.ExecuteSQL("SELECT LicenseID, LicenseType, RegistrationName, NoLicenses, CASE WHEN NoLicenses IS NULL THEN 'Not Installed' ELSE CAST(NoLicenses AS TEXT) END AS DisplayLabel, SupportExpires, RegistrationKey FROM Licenses WHERE (? = '' OR LicenseType = ?) ORDER BY LicenseID", Filter, Filter)
 
             Catch ex As Exception
 

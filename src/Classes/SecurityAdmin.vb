@@ -9,7 +9,7 @@ Namespace Passwordstate
 
             Try
 
-                Return Common.Query("SELECT UserID FROM SecurityAdministrators WHERE UserID = ? AND Role = ?", HttpContext.Current.Session("UserID"), Role).Rows.Count > 0
+                Return Common.ExecuteSQL("SELECT UserID FROM SecurityAdministrators WHERE UserID = ? AND Role = ?", HttpContext.Current.Session("UserID"), Role).Rows.Count > 0
 
             Catch ex As Exception
 

@@ -9,7 +9,7 @@ Namespace Passwordstate
 
             Try
 
-                HttpContext.Current.Session("LicenseReminder") = CBool(Common.Query("SELECT LicenseReminder FROM SystemSettings").Rows(0)("LicenseReminder")).ToString()
+                HttpContext.Current.Session("LicenseReminder") = CBool(Common.ExecuteSQL("SELECT LicenseReminder FROM SystemSettings").Rows(0)("LicenseReminder")).ToString()
 
             Catch ex As Exception
 
@@ -26,7 +26,7 @@ Namespace Passwordstate
 
             Try
 
-                Common.Execute("UPDATE SystemSettings SET LicenseReminder = ?", LicenseReminder)
+                Common.ExecuteSQL("UPDATE SystemSettings SET LicenseReminder = ?", LicenseReminder)
 
             Catch ex As Exception
 
