@@ -35,7 +35,7 @@ Public Class Site
                 If New Browser(Me).Open("/error/nonsecurityadmin.aspx").Contains("Access Denied") Then Exit Do
             Catch ex As Exception When DateTime.Now < deadline
             End Try
-        Loop
+        Loop While DateTime.Now < deadline
     End Sub
 
     Private Shared Function FreePort() As Integer
