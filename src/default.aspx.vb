@@ -122,7 +122,7 @@ Public Class admin_licenses_default
             ' the target always names this method.
             If ex.Message = "RedirectException" Or ex.Message = "Padding is invalid and cannot be removed." Then
 
-                If RedirectURL.ToString = "" Then
+                If RedirectURL = "" Then
                     RedirectURL = "/error/dataintegrityerror.aspx?method=" & HttpContext.Current.Server.UrlEncode(System.Reflection.MethodBase.GetCurrentMethod().Name)
                 End If
 
@@ -132,9 +132,9 @@ Public Class admin_licenses_default
 
                 ' Any other error is recorded in session and the debug log and not rethrown. The
                 ' page still renders, and TotalLicenseCount keeps whatever value it had before.
-                HttpContext.Current.Session("ErrorCode") = ex.Message.ToString
-                HttpContext.Current.Session("stacktrace") = ex.StackTrace.ToString
-                Common.AddDebugInfoData("General Error", "Error Code = " & ex.Message.ToString & ", StackTrace = " & ex.StackTrace.ToString, "Error")
+                HttpContext.Current.Session("ErrorCode") = ex.Message
+                HttpContext.Current.Session("stacktrace") = ex.StackTrace
+                Common.AddDebugInfoData("General Error", "Error Code = " & ex.Message & ", StackTrace = " & ex.StackTrace, "Error")
 
             End If
 
@@ -169,7 +169,7 @@ Public Class admin_licenses_default
         GridActionsComboBox.SelectedValue = "Grid Layout Actions..."
 
         Dim Script As String = "displayPopupMessage('Grid Settings Successfully Saved.');"
-        ScriptManager.RegisterStartupScript(Me, Me.GetType(), "runJavaScript", Script.ToString(), True)
+        ScriptManager.RegisterStartupScript(Me, Me.GetType(), "runJavaScript", Script, True)
 
     End Sub
 
@@ -185,9 +185,9 @@ Public Class admin_licenses_default
 
             ' These keys must be listed in the grid's DataKeyNames. A database null converts to
             ' "", which is what the "not installed" checks below compare against.
-            Dim LicenseType As String = DirectCast(DirectCast(e.Item, GridDataItem).OwnerTableView.DataKeyValues(e.Item.ItemIndex), Hashtable)("LicenseType").ToString()
-            Dim NoLicenses As String = DirectCast(DirectCast(e.Item, GridDataItem).OwnerTableView.DataKeyValues(e.Item.ItemIndex), Hashtable)("NoLicenses").ToString()
-            Dim RegistrationName As String = DirectCast(DirectCast(e.Item, GridDataItem).OwnerTableView.DataKeyValues(e.Item.ItemIndex), Hashtable)("RegistrationName").ToString()
+            Dim LicenseType As String = e.Item.OwnerTableView.DataKeyValues(e.Item.ItemIndex)("LicenseType").ToString()
+            Dim NoLicenses As String = e.Item.OwnerTableView.DataKeyValues(e.Item.ItemIndex)("NoLicenses").ToString()
+            Dim RegistrationName As String = e.Item.OwnerTableView.DataKeyValues(e.Item.ItemIndex)("RegistrationName").ToString()
 
             ' Only a client access row holding exactly "5" licences offers the trial extension.
             If LicenseType = "Client Access Licenses" And NoLicenses = "5" Then

@@ -47,7 +47,7 @@ Namespace Passwordstate
 
             Catch ex As Exception
 
-                HttpContext.Current.Session("ErrorCode") = ex.Message.ToString
+                HttpContext.Current.Session("ErrorCode") = ex.Message
 
             End Try
 
@@ -58,9 +58,9 @@ Namespace Passwordstate
         ''' </summary>
         Friend Shared Sub ReportError(ByVal ex As Exception)
 
-            HttpContext.Current.Session("ErrorCode") = ex.Message.ToString
-            HttpContext.Current.Session("stacktrace") = ex.StackTrace.ToString
-            AddDebugInfoData("General Error", "Error Code = " & ex.Message.ToString & ", StackTrace = " & ex.StackTrace.ToString, "Error")
+            HttpContext.Current.Session("ErrorCode") = ex.Message
+            HttpContext.Current.Session("stacktrace") = ex.StackTrace
+            AddDebugInfoData("General Error", "Error Code = " & ex.Message & ", StackTrace = " & ex.StackTrace, "Error")
 
         End Sub
 
