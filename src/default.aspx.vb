@@ -80,9 +80,7 @@ Public Class admin_licenses_default
     ''' </summary>
     Public Shared Sub QueryAvailableLicenses()
 
-        Dim ErrorCode As String = ""
         Dim RedirectURL As String = ""
-        Dim Method As String = ""
 
         Try
 
