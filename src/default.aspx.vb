@@ -86,13 +86,13 @@ Public Class admin_licenses_default
 
             ' OleDb needs a provider, so the configured connection string must not contain one of
             ' its own.
-            Dim strConnection As New OleDbConnection("Provider=SQLNCLI11;" & ConfigurationManager.ConnectionStrings("PasswordstateConnectionString").ConnectionString)
-            strConnection.Open()
+            Dim DBConnection As New OleDbConnection("Provider=SQLNCLI11;" & ConfigurationManager.ConnectionStrings("PasswordstateConnectionString").ConnectionString)
+            DBConnection.Open()
 
             Dim strSQL As String = "SELECT NoLicenses "
             strSQL += "FROM Licenses "
             strSQL += "WHERE (LicenseType = 'Client Access Licenses')"
-            Dim DBCommand As New OleDbCommand(strSQL, strConnection)
+            Dim DBCommand As New OleDbCommand(strSQL, DBConnection)
             Dim DBReader As OleDbDataReader = DBCommand.ExecuteReader()
 
             If DBReader.HasRows Then
@@ -110,7 +110,7 @@ Public Class admin_licenses_default
             ' Clean up objects
             DBReader.Dispose()
             DBCommand.Dispose()
-            strConnection.Dispose()
+            DBConnection.Dispose()
 
         Catch ex As Exception
 

@@ -70,10 +70,10 @@ Namespace Passwordstate
         Friend Shared Function ExecuteSQL(ByVal strSQL As String, ByVal ParamArray Values() As Object) As DataTable
 
             Dim Rows As New DataTable
-            Dim strConnection As New OleDbConnection("Provider=SQLNCLI11;" & ConfigurationManager.ConnectionStrings("PasswordstateConnectionString").ConnectionString)
-            strConnection.Open()
+            Dim DBConnection As New OleDbConnection("Provider=SQLNCLI11;" & ConfigurationManager.ConnectionStrings("PasswordstateConnectionString").ConnectionString)
+            DBConnection.Open()
 
-            Dim DBCommand As New OleDbCommand(strSQL, strConnection)
+            Dim DBCommand As New OleDbCommand(strSQL, DBConnection)
             For Each Value As Object In Values
                 DBCommand.Parameters.AddWithValue("?", Value)
             Next
@@ -82,7 +82,7 @@ Namespace Passwordstate
 
             ' Clean up objects
             DBCommand.Dispose()
-            strConnection.Dispose()
+            DBConnection.Dispose()
 
             Return Rows
 
